@@ -265,9 +265,8 @@ Public Class openButton
     End Sub
 
     Private Sub ffCheck_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ffCheck.CheckedChanged
-        ' Changing rwCheck.Checked raises its CheckedChanged handler, which in turn sets
-        ' ffCheck.Checked.
-        rwCheck.Checked = False
+        ' Only a check ends the other scan, so that rwCheck's handler leaves ffCheck as it is.
+        If ffCheck.Checked Then rwCheck.Checked = False
         ' The button reads "Play" during a scan because pressing it returns to normal playback.
         ppButton.Text = "Play"
         If Not Video Is Nothing Then
@@ -308,7 +307,7 @@ Public Class openButton
 
     Private Sub rwCheck_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rwCheck.CheckedChanged
         ppButton.Text = "Play"
-        ffCheck.Checked = False
+        If rwCheck.Checked Then ffCheck.Checked = False
         If Not Video Is Nothing Then
             If rwCheck.Checked Then
                 RW.Enabled = True
