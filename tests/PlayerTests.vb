@@ -186,10 +186,12 @@ Public Class PlayerTests
     <Fact>
     Public Sub ClockFollowsThePositionAndStopsAtTheEnd()
         Dim v As Video = Open(10)
-        v.CurrentPosition = 8
+        player.ppButton.PerformClick()
+        v.CurrentPosition = 8.2
         WaitFor(Function() player.timeLabel.Text = "00:00:08")
         Assert.Equal(8, player.progressBar.Value)
         Assert.Equal(8, player.pbMini.Value)
+        player.ppButton.PerformClick()
         WaitFor(Function() Not v.Playing)
         Assert.Equal(0, v.CurrentPosition)
     End Sub
@@ -245,7 +247,7 @@ Public Class PlayerTests
 
     <Fact>
     Public Sub CheckingOneScanEndsTheOther()
-        Open(100)
+        Open(10)
         player.rwCheck.Checked = True
         player.ffCheck.Checked = True
         Assert.True(player.FF.Enabled)
