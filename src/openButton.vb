@@ -120,9 +120,11 @@ Public Class openButton
 
             If e.X > pbMini.Width Then
                 pbMini.Value = pbMini.Maximum
+            ElseIf e.X < 0 Then
+                pbMini.Value = pbMini.Minimum
             Else
                 ' Maps the mouse x to a position; e.g. width 100, Maximum 125, x 40 gives 50
-                ' seconds; a point past the right edge is clamped to Maximum.
+                ' seconds; a point past the right or left edge is clamped to Maximum or Minimum.
                 pbMini.Value = CType(e.X * pbMini.Maximum / pbMini.Width, Integer)
             End If
 
@@ -136,6 +138,8 @@ Public Class openButton
 
             If e.X > pbMini.Width Then
                 pbMini.Value = pbMini.Maximum
+            ElseIf e.X < 0 Then
+                pbMini.Value = pbMini.Minimum
             Else
                 pbMini.Value = CType(e.X * pbMini.Maximum / pbMini.Width, Integer)
             End If
@@ -210,6 +214,7 @@ Public Class openButton
         CMD.FileName = ""
         CMD.ShowDialog()
         If CMD.FileName <> "" Then
+            If Video IsNot Nothing Then Video.Dispose()
             Video = Nothing
             Video = New Video(CMD.FileName)
             Video.Owner = PictureBox1

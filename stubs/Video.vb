@@ -1,6 +1,7 @@
 ' Stand-in for Managed DirectX's AudioVideoPlayback.Video: it shows no picture and makes no sound,
 ' but the length is read from the file itself and the position moves with the clock while it plays.
 Public Class Video
+    Implements IDisposable
 
     Private ReadOnly clock As New Stopwatch()
     Private startPosition As Double
@@ -57,6 +58,13 @@ Public Class Video
     Public Sub [Stop]()
         clock.Reset()
         startPosition = 0
+    End Sub
+
+    ''' <summary>
+    ''' Releases the video; the stand-in holds no file after New, so this only stops the clock.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        clock.Reset()
     End Sub
 
 End Class

@@ -298,8 +298,12 @@ Public Class PlayerTests
 
         Raise(player.pbMini, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, player.pbMini.Width \ 2, 5, 0))
         Assert.Equal(5, v.CurrentPosition)
+        Raise(player.pbMini, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, -10, 5, 0))
+        Assert.Equal(0, v.CurrentPosition)
         Raise(player.pbMini, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, player.pbMini.Width + 10, 5, 0))
         Assert.Equal(10, v.CurrentPosition)
+        Raise(player.pbMini, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, -10, 5, 0))
+        Assert.Equal(0, v.CurrentPosition)
 
         player.stMini.PerformClick()
         Assert.Equal(0, v.CurrentPosition)
