@@ -108,7 +108,7 @@ Public Class openButton
     End Sub
 
     Private Sub ppMini_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ppMini.Click
-        ppButton_Click(sender, e) '同じことをする
+        ppButton_Click(sender, e) 'same as ppButton clicked
     End Sub
 
     Private Sub stMini_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles stMini.Click
